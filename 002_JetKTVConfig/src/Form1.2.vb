@@ -316,7 +316,6 @@ Partial Public Class Form1
 
     Private Sub Form1_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         dbClose()
-        Application.Exit()
     End Sub
 
     Sub getNewData(id As Integer)

@@ -1,0 +1,59 @@
+Imports System.IO
+Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' A fresh working folder, as the programs run in: song.mdb and juyin.mdb made from the shipped
+''' schema, no config.ini yet. It becomes the current directory.
+''' </summary>
+Public Class Workspace
+    Public ReadOnly Folder As String
+
+    Public Sub New()
+        Folder = Path.Combine(Path.GetTempPath(), "jetktv-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        MakeDatabase(Path.Combine(Folder, "song.mdb"), "song.sql")
+        MakeDatabase(Path.Combine(Folder, "juyin.mdb"), "juyin.sql")
+        Environment.CurrentDirectory = Folder
+        JetKTVConfig.Main.songDBPath = ".\"
+    End Sub
+
+    Public Shared Sub MakeDatabase(file As String, schema As String, ParamArray sql() As String)
+        Dim here As String = Path.GetDirectoryName(GetType(Workspace).Assembly.Location)
+        Using connection As New SqliteConnection("Data Source=" & file)
+            connection.Open()
+            For Each text As String In {IO.File.ReadAllText(Path.Combine(here, schema))}.Concat(sql)
+                Using command As New SqliteCommand(text, connection)
+                    command.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>Runs SQL on song.mdb (or another file of the folder) and gives the first column of each row.</summary>
+    Public Function Query(sql As String, Optional file As String = "song.mdb") As List(Of String)
+        Dim rows As New List(Of String)
+        Using connection As New SqliteConnection("Data Source=" & Path.Combine(Folder, file))
+            connection.Open()
+            Using reader = New SqliteCommand(sql, connection).ExecuteReader()
+                While reader.Read()
+                    rows.Add(Convert.ToString(reader.GetValue(0)))
+                End While
+            End Using
+        End Using
+        Return rows
+    End Function
+
+    Public Function Ini() As String
+        Return File.ReadAllText(Path.Combine(Folder, "config.ini"))
+    End Function
+
+    ''' <summary>Shows a new settings window as the program does, with its Load and Shown.</summary>
+    Public Shared Function ShowConfig() As JetKTVConfig.Form1
+        Dim form As New JetKTVConfig.Form1()
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+End Class

@@ -49,6 +49,24 @@ Public Class Workspace
         Return File.ReadAllText(Path.Combine(Folder, "config.ini"))
     End Function
 
+    ''' <summary>
+    ''' Answers the next modal dialog or message box with this result, as a user would, once it is
+    ''' open.
+    ''' </summary>
+    Public Shared Sub AnswerNextDialog(result As DialogResult)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms
+                                       If open.Modal Then
+                                           timer.Stop()
+                                           open.DialogResult = result
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>Shows a new settings window as the program does, with its Load and Shown.</summary>
     Public Shared Function ShowConfig() As JetKTVConfig.Form1
         Dim form As New JetKTVConfig.Form1()

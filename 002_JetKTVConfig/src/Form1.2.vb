@@ -13,7 +13,7 @@ Partial Public Class Form1
         ' While this flag is set, INIEdit ignores the change events raised by filling the
         ' controls, so loading values does not enable btnUpdate.
         isINIFilling = True
-        chkTopMost.Checked = Me.TopMost
+        chkTopMost.Checked = topmostSetting = "True"
         chkMixMode.Checked = mixMode
         chkFixSinger.Checked = fixSingerMode
         cmbMixRatio.Text = mixRatio.ToString("0.0")
@@ -303,9 +303,10 @@ Partial Public Class Form1
             labCheckSongDB.Text = "已確認歌曲資料庫檔案存在。"
         End If
 
-        ' The open connection is closed before dbOpen so that only one connection stays in use.
+        ' Both open connections are closed before dbOpen opens them again.
         If isDBOpen Then
             conn.Close()
+            juyinConn.Close()
             isDBOpen = False
             conn.Dispose()
         End If
@@ -414,7 +415,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub INIEdit(sender As Object, e As EventArgs) Handles cmbRecordType.TextChanged, txtRecordPath.TextChanged, chkRecordRestart.CheckedChanged, cmbMainScreen.SelectedIndexChanged, cmbPlayScreen.SelectedIndexChanged, chkTopMost.CheckedChanged, cmbDriveList.SelectedIndexChanged, txtZoomRatio.TextChanged, txtZoomAdjValue.TextChanged, cmbSoundVolume.TextChanged, cmbVideoRander.SelectedIndexChanged, cmbMixRatio.TextChanged, cmbZoomMode.SelectedIndexChanged, chkMixMode.CheckedChanged, chkFixSinger.CheckedChanged, cmbLogo.SelectedIndexChanged, chkDeInterlace.CheckedChanged, chkRemoter.CheckedChanged
+    Private Sub INIEdit(sender As Object, e As EventArgs) Handles cmbRecordType.TextChanged, txtRecordPath.TextChanged, chkRecordRestart.CheckedChanged, cmbMainScreen.SelectedIndexChanged, cmbPlayScreen.SelectedIndexChanged, chkTopMost.CheckedChanged, cmbDriveList.SelectedIndexChanged, txtZoomRatio.TextChanged, txtZoomAdjValue.TextChanged, cmbSoundVolume.TextChanged, cmbVideoRander.SelectedIndexChanged, cmbMixRatio.TextChanged, cmbZoomMode.SelectedIndexChanged, chkMixMode.CheckedChanged, chkFixSinger.CheckedChanged, cmbLogo.SelectedIndexChanged, chkDeInterlace.CheckedChanged, chkRemoter.CheckedChanged, cmbLoadingLimit.TextChanged, txtSongDB.TextChanged
 
         If isINIFilling Then Exit Sub
         isINIEdit = True
@@ -499,6 +500,9 @@ Partial Public Class Form1
 
         recordType = cmbRecordType.Text
         writeIni("Settings", "recordType", recordType)
+
+        loadingLimit = CInt(cmbLoadingLimit.Text)
+        writeIni("Settings", "loadingLimit", loadingLimit.ToString)
 
         zoomAdjValue = txtZoomAdjValue.Text
         writeIni("Adjustment", "zoomAdjValue", zoomAdjValue)

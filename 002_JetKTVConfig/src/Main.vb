@@ -224,6 +224,7 @@ Module Main
         songDBPath = readIniString("Settings", "SongDB", songDBPath)
         songFixPath = readIniString("Settings", "SongPath", "{appDrive}")
         recordPath = readIniString("Settings", "RecordPath", recordPath)
+        recordRestart = If(readIniString("Settings", "recordRestart", "Yes") = "Yes", True, False)
         recordType = LCase(readIniString("Settings", "RecordType", "mp3"))
         ' The value is lowercased first, so MP3 or Wav are accepted. Anything else falls back to
         ' mp3.
@@ -265,9 +266,8 @@ Module Main
 
     Public Sub dbOpen()
         Dim tmpCmd As New OleDbCommand
-        ' songDBPath is joined directly to song.mdb, so it must end with a path separator, as the
-        ' default .\ does.
-        conn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & songDBPath & "song.mdb;Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
+        ' songDB is the song.mdb of the folder chosen in the settings (txtSongDB).
+        conn.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & songDB & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
         conn.Open()
         isDBOpen = True
 

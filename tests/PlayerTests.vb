@@ -1,15 +1,9 @@
-Imports System.Reflection
 Imports JetKTV2025
 
 Public Class PlayerTests
     Implements IDisposable
 
     Private ReadOnly work As New Workspace()
-
-    ''' <summary>Calls a control's protected On... method, as the window system does for an event.</summary>
-    Private Shared Sub Raise(target As Object, method As String, args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
-    End Sub
 
     Private Shared Function StartPlayer() As Form1
         Dim main = JetKTV2025.My.MyProject.Forms.Form1
@@ -54,24 +48,24 @@ Public Class PlayerTests
         Assert.Equal(60, label.Font.SizeInPoints, 1)
 
         Dim left As Integer = label.Left
-        Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
+        Workspace.Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
         Assert.Equal(left - 5, label.Left)
 
         ' Without a title the welcome text comes round again.
         label.Left = -label.Width
-        Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
+        Workspace.Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
         Assert.Equal(banner.Width, label.Left)
         Assert.Equal(banner.ktvMarkee, label.Text)
 
         banner.nowPlayTitle = "Song A"
         label.Left = 100
-        Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
+        Workspace.Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
         Assert.Equal(banner.ktvMarkee, label.Text)
         label.Left = -label.Width
-        Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
+        Workspace.Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
         Assert.Equal("Song A", label.Text)
         label.Left = -label.Width
-        Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
+        Workspace.Raise(banner.timerMarkee, "OnTick", EventArgs.Empty)
         Assert.Equal(banner.ktvMarkee, label.Text)
         Main.screenScale = 1
     End Sub
@@ -81,13 +75,13 @@ Public Class PlayerTests
         Dim main = StartPlayer()
         Dim player = JetKTV2025.My.MyProject.Forms.frmPlayer
         JetKTV2025.Main.remoter = True
-        Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+        Workspace.Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Escape))
         Assert.False(main.IsDisposed)
 
         JetKTV2025.Main.remoter = False
-        Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Space))
+        Workspace.Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Space))
         Assert.False(main.IsDisposed)
-        Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+        Workspace.Raise(player, "OnKeyDown", New KeyEventArgs(Keys.Escape))
         Assert.True(main.IsDisposed)
     End Sub
 
@@ -99,12 +93,12 @@ Public Class PlayerTests
         Application.DoEvents()
         JetKTV2025.Main.mainScreen = 0
         JetKTV2025.Main.playScrren = 1
-        Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
+        Workspace.Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
         Application.DoEvents()
         Assert.False(main.Focused)
 
         JetKTV2025.Main.playScrren = 0
-        Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
+        Workspace.Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
         Application.DoEvents()
         Assert.True(main.Focused)
     End Sub

@@ -21,6 +21,7 @@ Public Class Workspace
 
     Public Shared Sub MakeDatabase(file As String, schema As String, ParamArray sql() As String)
         Dim here As String = Path.GetDirectoryName(GetType(Workspace).Assembly.Location)
+        IO.File.Delete(file)
         Using connection As New SqliteConnection("Data Source=" & file)
             connection.Open()
             For Each text As String In {IO.File.ReadAllText(Path.Combine(here, schema))}.Concat(sql)
@@ -51,20 +52,30 @@ Public Class Workspace
 
     ''' <summary>
     ''' Answers the next modal dialog or message box with this result, as a user would, once it is
-    ''' open.
+    ''' open; a file dialog gets the file name typed in and is accepted.
     ''' </summary>
-    Public Shared Sub AnswerNextDialog(result As DialogResult)
+    Public Shared Sub AnswerNextDialog(result As DialogResult, Optional fileName As String = Nothing)
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
                                        If open.Modal Then
                                            timer.Stop()
-                                           open.DialogResult = result
+                                           If fileName Is Nothing Then
+                                               open.DialogResult = result
+                                           Else
+                                               open.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                               CType(open.AcceptButton, Button).PerformClick()
+                                           End If
                                            Exit For
                                        End If
                                    Next
                                End Sub
         timer.Start()
+    End Sub
+
+    ''' <summary>Calls a control's protected On... method, as the window system does for an event.</summary>
+    Public Shared Sub Raise(target As Object, method As String, args As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
     End Sub
 
     ''' <summary>Shows a new settings window as the program does, with its Load and Shown.</summary>

@@ -200,7 +200,7 @@ Partial Public Class Form1
 
 
         Select Case cmbWordSQL.Text
-            Case "1-2字"
+            Case "1-2字部"
                 wordSQL = " Word <= 2 "
             Case "3字部"
                 wordSQL = " Word = 3 "

@@ -382,10 +382,10 @@ Partial Public Class Form1
                 stroke = getStroke(s.Title)
             End If
             singerID = getSingerID(Singer, s.Sex)
-            ' Setting the combo text selects the matching item, and SelectedIndex + 1 is what gets
-            ' stored as Song_Type and Song_Channel below.
+            ' Setting the combo text selects the matching language, and SelectedIndex + 1 is what
+            ' gets stored as Song_Type and Song_Channel below. The channel is the staged song's own.
             cmbType.Text = s.Lang
-            cmbChannel.Text = cmbDefaultChannel.Text
+            cmbChannel.SelectedIndex = s.Channel - 1
             Dim SQLstr As String = "INSERT INTO tbl_song (Song_ID, Song_Title, Song_Singer, Song_SingerList, Song_Word, Song_Type, Song_Channel, Song_Filename, Song_Path, Song_Juyin, Song_Stroke) "
             SQLstr &= "VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
             Dim insertCmd As New OleDb.OleDbCommand(SQLstr, conn)

@@ -86,7 +86,7 @@ static int same_name(const char *a, const char *a_end, const char *name)
 }
 
 /* Walks the lines of data. Within the named section, finds the line of key; reports where the
- * section header, its last non-blank line and the key's line and value lie. */
+ * section's last non-blank line ends and where the key's line and value lie. */
 struct place {
     const char *section_end; /* end of the last non-blank line of the section, or NULL */
     const char *key_line, *key_line_end, *value, *value_end;

@@ -32,10 +32,10 @@ Public Class Workspace
         End Using
     End Sub
 
-    ''' <summary>Runs SQL on song.mdb (or another file of the folder) and gives the first column of each row.</summary>
-    Public Function Query(sql As String, Optional file As String = "song.mdb") As List(Of String)
+    ''' <summary>Runs SQL on song.mdb and gives the first column of each row.</summary>
+    Public Function Query(sql As String) As List(Of String)
         Dim rows As New List(Of String)
-        Using connection As New SqliteConnection("Data Source=" & Path.Combine(Folder, file))
+        Using connection As New SqliteConnection("Data Source=" & Path.Combine(Folder, "song.mdb"))
             connection.Open()
             Using reader = New SqliteCommand(sql, connection).ExecuteReader()
                 While reader.Read()

@@ -19,7 +19,7 @@ CREATE TABLE Tbl_Song (
 );
 CREATE TABLE Tbl_Singer (
     Singer_ID INTEGER PRIMARY KEY AUTOINCREMENT,
-    Singer_Name TEXT,
+    Singer_Name TEXT COLLATE NOCASE,
     Singer_Sex INTEGER,
     Singer_Juyin TEXT,
     Singer_Stroke INTEGER

@@ -2,6 +2,8 @@
 ' OleDb is not implemented and the ACE provider exists only on Windows). Only the members the
 ' programs call, handing the work on to SQLite through Mono.Data.Sqlite: the .mdb files named by
 ' "Data Source" are SQLite databases made from the schema that ships with the settings program.
+' Text compares as in Access, without regard to case: INSTR in a query is AccessInStr below, and the
+' schema gives Singer_Name COLLATE NOCASE for "=".
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -12,6 +14,10 @@ Namespace System.Data.OleDb
 
         Private _connectionString As String = ""
         Friend Sqlite As SqliteConnection
+
+        Shared Sub New()
+            SqliteFunction.RegisterFunction(GetType(AccessInStr))
+        End Sub
 
         Public Property ConnectionString As String
             Get
@@ -49,6 +55,20 @@ Namespace System.Data.OleDb
             Close()
             _connectionString = ""
         End Sub
+    End Class
+
+    ''' <summary>
+    ''' Access's InStr(text, part) in a query: the 1-based position of part in text without regard to
+    ''' case, 0 when it is not there, Null when either is Null. It takes the place of SQLite's instr.
+    ''' </summary>
+    <SqliteFunction(Name:="INSTR", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Public Class AccessInStr
+        Inherits SqliteFunction
+
+        Public Overrides Function Invoke(args() As Object) As Object
+            If IsDBNull(args(0)) OrElse IsDBNull(args(1)) Then Return DBNull.Value
+            Return Convert.ToString(args(0)).IndexOf(Convert.ToString(args(1)), StringComparison.OrdinalIgnoreCase) + 1
+        End Function
     End Class
 
     Public Class OleDbParameterCollection

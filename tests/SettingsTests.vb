@@ -6,9 +6,12 @@ Public Class SettingsTests
     Public Sub EverySettingIsSavedAndShownAfterARestart()
         Dim work As New Workspace()
         Dim form = Workspace.ShowConfig()
+        ' The saved play screen 1 is not on this one-screen display, so none is shown and 更新 keeps it.
+        form.chkTopMost.Checked = True
+        form.btnUpdate.PerformClick()
+        Assert.Contains("PlayScreen=1", work.Ini())
         form.cmbMainScreen.SelectedIndex = 0
         form.cmbPlayScreen.SelectedIndex = 0
-        form.chkTopMost.Checked = True
         form.chkMixMode.Checked = True
         form.chkFixSinger.Checked = True
         form.cmbMixRatio.Text = "0.5"

@@ -428,10 +428,11 @@ Partial Public Class Form1
 
     Private Sub btnUpdate_Click(sender As Object, e As EventArgs) Handles btnUpdate.Click
         ' Only the first character is read, which is the 0-based screen index written at the start
-        ' of each item in Form1_Load. This works for up to ten screens.
-        mainScreen = CInt(Mid(cmbMainScreen.Text, 1, 1))
+        ' of each item in Form1_Load. This works for up to ten screens. With no screen shown (the
+        ' saved one is not connected now), the saved index is kept.
+        If cmbMainScreen.Text <> "" Then mainScreen = CInt(Mid(cmbMainScreen.Text, 1, 1))
         writeIni("Settings", "MainScreen", mainScreen.ToString)
-        playScrren = CInt(Mid(cmbPlayScreen.Text, 1, 1))
+        If cmbPlayScreen.Text <> "" Then playScrren = CInt(Mid(cmbPlayScreen.Text, 1, 1))
         writeIni("Settings", "PlayScreen", playScrren.ToString)
         ' This relies on each zoom-mode item text starting with its 1-based mode number as a
         ' single digit.

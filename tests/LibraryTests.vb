@@ -168,28 +168,36 @@ Public Class LibraryTests
     End Sub
 
     ''' <summary>
-    ''' Drops a folder holding two complete names, a name without a title and a text file, and a
-    ''' file whose name has one part.
+    ''' Drops a folder holding two complete names, a name without a title, a text file and a name
+    ''' with no extension, a file whose name has one part and one ending in ".mp".
     ''' </summary>
     Private Sub DropNewSongs()
         Dim folder As String = Path.Combine(work.Folder, "new")
         Directory.CreateDirectory(Path.Combine(folder, "sub"))
-        For Each name As String In {"國語_男_Jay_晴天.mp4", "台語-女-Newcomer-天(MV).MKV", "notes.txt", Path.Combine("sub", "英語_團_Band.avi"), Path.Combine("..", "single.mp4")}
+        For Each name As String In {"國語_男_Jay_晴天.mp4", "台語-女-Newcomer-天(MV).MKV", "notes.txt", "國語_女_Faye_紅豆", Path.Combine("sub", "英語_團_Band.avi"), Path.Combine("..", "single.mp4"), Path.Combine("..", "國語_女_Faye_紅豆.mp")}
             File.WriteAllText(Path.Combine(folder, name), "")
         Next
-        Drop(folder, Path.Combine(work.Folder, "single.mp4"))
+        Drop(folder, Path.Combine(work.Folder, "single.mp4"), Path.Combine(work.Folder, "國語_女_Faye_紅豆.mp"))
     End Sub
 
     <Fact>
     Public Sub DropStagesSongsSplitByTheFieldOrder()
         DropNewSongs()
-        Assert.Equal("辨識結果：成功 3 首歌曲，失敗 2 首歌曲。", form.labStatus.Text)
+        Assert.Equal("辨識結果：成功 3 首歌曲，失敗 4 首歌曲。", form.labStatus.Text)
         Assert.Equal("加歌區：3 首歌曲", form.labShow.Text)
         Assert.Equal({"待編", "國語", "2", "男", "Jay", "晴天"}, Staged("晴天").SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(cell) cell.Text))
         Assert.Equal("Newcomer", Staged("天(MV)").SubItems(4).Text)
         Assert.Equal(Color.Red, Staged("").ForeColor)
         Assert.NotEqual(Color.Red, Staged("晴天").ForeColor)
         Assert.True(form.btnAddtoDB.Enabled)
+
+        Dim many As String = Path.Combine(work.Folder, "many")
+        Directory.CreateDirectory(many)
+        For i As Integer = 1 To 2001
+            File.WriteAllText(Path.Combine(many, "國語_男_Jay_" & i & ".mp4"), "")
+        Next
+        Drop(many)
+        Assert.Equal("加歌區：2001 首歌曲", form.labShow.Text)
     End Sub
 
     <Fact>

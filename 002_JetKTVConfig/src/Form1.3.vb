@@ -17,7 +17,8 @@ Partial Public Class Form1
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
         Dim fileCount As Integer = 0
         Dim faildCount As Integer = 0
-        ' fileList is 1-based: fileCount is raised before storing, so slot 0 stays unused.
+        ' fileList is 1-based: fileCount is raised before storing, so slot 0 stays unused. It
+        ' grows when a drop holds more files.
         Dim fileList(2000) As String
         ' The index is the sex code: 0 女, 1 男, 2 團.
         Dim SexA = {"女", "男", "團"}
@@ -26,11 +27,13 @@ Partial Public Class Form1
             If System.IO.Directory.Exists(path) Then
                 Dim allFiles() As String = System.IO.Directory.GetFiles(path, "*.*", System.IO.SearchOption.AllDirectories)
                 For Each singlefile As String In allFiles
-                    ' The extension is lowercased so ".MP4" matches the list.
+                    ' The extension is lowercased so ".MP4" matches the list. Only a whole entry
+                    ' matches, so a name with no extension or with ".mp" is refused.
                     Dim ext As String = System.IO.Path.GetExtension(singlefile).ToLower()
-                    If InStr(".mp4|.mpg|.mpeg|.mkv|.avi|.mov", ext) > 0 Then
+                    If InStr("|.mp4|.mpg|.mpeg|.mkv|.avi|.mov|", "|" & ext & "|") > 0 Then
                         If System.IO.File.Exists(singlefile) Then
                             fileCount += 1
+                            If fileCount > UBound(fileList) Then ReDim Preserve fileList(fileCount * 2)
                             fileList(fileCount) = singlefile
                         Else
                             faildCount += 1
@@ -41,13 +44,14 @@ Partial Public Class Form1
                 Next
             Else
                 Dim ext As String = System.IO.Path.GetExtension(path).ToLower()
-                If InStr(".mp4|.mpg|.mpeg|.mkv|.avi|.mov", ext) = 0 Then
+                If InStr("|.mp4|.mpg|.mpeg|.mkv|.avi|.mov|", "|" & ext & "|") = 0 Then
                     faildCount += 1
                 Else
                     If Not System.IO.File.Exists(path) Then
                         faildCount += 1
                     Else
                         fileCount += 1
+                        If fileCount > UBound(fileList) Then ReDim Preserve fileList(fileCount * 2)
                         fileList(fileCount) = path
                     End If
                 End If
@@ -66,6 +70,7 @@ Partial Public Class Form1
             ' songError keeps the number of collected files, and fileCount restarts to count
             ' parsed names, which is also the addSong slot.
             Dim songError As Integer = fileCount
+            If songError > UBound(addSong) Then ReDim Preserve addSong(songError)
             fileCount = 0
             For p As Integer = 1 To songError
                 Dim path As String = fileList(p)

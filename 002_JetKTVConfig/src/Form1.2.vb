@@ -327,7 +327,7 @@ Partial Public Class Form1
         labNewID.Text = id.ToString
         txtID.Text = "待編"
         txtTitle.Text = row.Title
-        ' The library separates singers with "、" and the editor shows "&"; saveData converts the
+        ' The library separates singers with "、" and the editor shows "&"; btnAddtoDB converts the
         ' text back before writing.
         txtSingerList.Text = row.SingerList.Replace("、", "&")
         txtWord.Text = row.Word.ToString
@@ -673,9 +673,9 @@ Partial Public Class Form1
         songRow.Lang = cmbType.Text
         songRow.Title = txtTitle.Text
         songRow.SingerList = txtSingerList.Text.Replace("、", "&")
-        songRow.Singer = txtSingerList.Text
-        If InStr(songRow.Singer, "、") > 0 Then
-            songRow.Singer = Mid(songRow.Singer, 1, InStr(songRow.Singer, "、") - 1)
+        songRow.Singer = songRow.SingerList
+        If InStr(songRow.Singer, "&") > 0 Then
+            songRow.Singer = Mid(songRow.Singer, 1, InStr(songRow.Singer, "&") - 1)
         End If
 
         ' A non-numeric word count is stored as 0.

@@ -4,7 +4,8 @@
  * "kernel32". Only the two calls the code makes: GetPrivateProfileStringW and
  * WritePrivateProfileStringW. Their ByVal String arguments are VB "Declare" strings, which Mono
  * hands over as UTF-8; the returned string goes into a StringBuilder buffer of UTF-16 characters.
- * The ini file is read and written as UTF-8 (a leading BOM is skipped and kept); section and key
+ * The ini file is read and written as UTF-8; a leading UTF-8 BOM is not skipped, as Windows reads
+ * it as text before the first line, so that line is no section header. Section and key
  * names match case-insensitively; "\" in the file name is a path separator.
  */
 #include <stdint.h>
@@ -97,8 +98,6 @@ static void find(const char *data, const char *section, const char *key, struct 
     const char *line = data;
     int in_section = 0;
     memset(pl, 0, sizeof *pl);
-    if (strncmp(line, "\xEF\xBB\xBF", 3) == 0)
-        line += 3;
     while (*line) {
         const char *eol = strchr(line, '\n'), *s = line, *e;
         if (!eol)

@@ -13,6 +13,10 @@ Public Class ConfigStartTests
             Assert.True(Main.isDBOpen)
             Assert.Equal(Color.Green, form.labCheckSongDB.ForeColor)
             Assert.Equal("JetKTV系統設定", form.TabControl1.SelectedTab.Text)
+            ' A second start reads back what the first start saved.
+            form.Close()
+            form = Workspace.ShowConfig()
+            Assert.Equal(1, Main.playScrren)
         Finally
             form.Close()
         End Try

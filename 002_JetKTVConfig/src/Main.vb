@@ -126,8 +126,9 @@ Module Main
             改寫後.Add($"{key}={value}")
         End If
 
-        ' The whole file is rewritten as UTF-8, with all other lines kept as read.
-        File.WriteAllLines(path, 改寫後, System.Text.Encoding.UTF8)
+        ' The whole file is rewritten as UTF-8, with all other lines kept as read. It has no
+        ' byte-order mark, which the profile API would read as part of the first section header.
+        File.WriteAllLines(path, 改寫後, New System.Text.UTF8Encoding(False))
     End Sub
 
     Public Sub writeIni(ByVal Section As String, ByVal ParamName As String, ByVal ParamVal As String)

@@ -88,9 +88,13 @@ Public Class OutlineLabel
                     Dim br2 As Brush
                     br2 = New SolidBrush(TextColor)
                     gs.DrawString(Me.Text, Me.Font, br2, New RectangleF(0 + x, 0 + y, Width, Height), sf)
+                    br2.Dispose()
                 End If
             Next
         Next
-        gs.DrawString(Me.Text, Me.Font, New SolidBrush(OutLineColor), New RectangleF(0, 0, Width, Height), sf)
+        Using fill As New SolidBrush(OutLineColor)
+            gs.DrawString(Me.Text, Me.Font, fill, New RectangleF(0, 0, Width, Height), sf)
+        End Using
+        sf.Dispose()
     End Sub
 End Class

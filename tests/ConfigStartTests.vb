@@ -16,7 +16,7 @@ Public Class ConfigStartTests
             ' A second start reads back what the first start saved.
             form.Close()
             form = Workspace.ShowConfig()
-            Assert.Equal(1, Main.playScrren)
+            Assert.Equal(1, Main.playScreen)
         Finally
             form.Close()
         End Try

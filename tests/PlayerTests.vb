@@ -24,7 +24,7 @@ Public Class PlayerTests
         StartPlayer()
         Dim player = JetKTV2025.My.MyProject.Forms.frmPlayer, banner = JetKTV2025.My.MyProject.Forms.frmMarkee
         Dim area As Rectangle = Screen.PrimaryScreen.Bounds
-        Assert.Equal(1, Main.playScrren)
+        Assert.Equal(1, Main.playScreen)
         Assert.Equal(area, player.Bounds)
         Assert.True(banner.Visible)
         Assert.Equal(area.Location, banner.Location)
@@ -92,12 +92,12 @@ Public Class PlayerTests
         player.Focus()
         Application.DoEvents()
         JetKTV2025.Main.mainScreen = 0
-        JetKTV2025.Main.playScrren = 1
+        JetKTV2025.Main.playScreen = 1
         Workspace.Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
         Application.DoEvents()
         Assert.False(main.Focused)
 
-        JetKTV2025.Main.playScrren = 0
+        JetKTV2025.Main.playScreen = 0
         Workspace.Raise(player.playPanel, "OnDoubleClick", EventArgs.Empty)
         Application.DoEvents()
         Assert.True(main.Focused)

@@ -10,7 +10,7 @@ Public Class Form1
         Me.StartPosition = FormStartPosition.Manual
         Me.Location = ScreenOf(mainScreen).WorkingArea.Location
 
-        Dim playArea As Rectangle = ScreenOf(playScrren).Bounds
+        Dim playArea As Rectangle = ScreenOf(playScreen).Bounds
         frmPlayer.StartPosition = FormStartPosition.Manual
         frmPlayer.Bounds = playArea
         frmPlayer.Show()

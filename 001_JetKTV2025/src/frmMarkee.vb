@@ -14,7 +14,7 @@ Public Class frmMarkee
             Return cp
         End Get
     End Property
-    Private Sub playScreen_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub frmMarkee_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         labMarkee.Left = Me.Width
         Dim randomCode As Integer
         ' Int(10 * Rnd()) + 1 gives 1 to 10; for example, Rnd 0.95 gives Int(9.5) + 1 = 10.

@@ -8,12 +8,12 @@ Public Class frmPlayer
             Return cp
         End Get
     End Property
-    Private Sub playScreen_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmPlayer_Load(sender As Object, e As EventArgs) Handles Me.Load
         playPanel.Top = 0
         playPanel.Left = 0
     End Sub
 
-    Private Sub playScreen_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
+    Private Sub frmPlayer_SizeChanged(sender As Object, e As EventArgs) Handles Me.SizeChanged
         ' The panel always covers the whole borderless window.
         playPanel.Width = Me.Width
         playPanel.Height = Me.Height
@@ -42,7 +42,7 @@ Public Class frmPlayer
     End Sub
 
     Private Sub playPanel_DoubleClick(sender As Object, e As EventArgs) Handles playPanel.DoubleClick
-        If Main.mainScreen = Main.playScrren Then
+        If Main.mainScreen = Main.playScreen Then
             Form1.Focus()
         End If
     End Sub

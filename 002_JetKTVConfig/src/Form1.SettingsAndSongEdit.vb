@@ -143,7 +143,7 @@ Partial Public Class Form1
             If i = mainScreen Then
                 cmbMainScreen.SelectedIndex = i
             End If
-            If i = playScrren Then
+            If i = playScreen Then
                 cmbPlayScreen.SelectedIndex = i
             End If
         Next
@@ -432,8 +432,8 @@ Partial Public Class Form1
         ' saved one is not connected now), the saved index is kept.
         If cmbMainScreen.Text <> "" Then mainScreen = CInt(Mid(cmbMainScreen.Text, 1, 1))
         writeIni("Settings", "MainScreen", mainScreen.ToString)
-        If cmbPlayScreen.Text <> "" Then playScrren = CInt(Mid(cmbPlayScreen.Text, 1, 1))
-        writeIni("Settings", "PlayScreen", playScrren.ToString)
+        If cmbPlayScreen.Text <> "" Then playScreen = CInt(Mid(cmbPlayScreen.Text, 1, 1))
+        writeIni("Settings", "PlayScreen", playScreen.ToString)
         ' This relies on each zoom-mode item text starting with its 1-based mode number as a
         ' single digit.
         zoomModeStd = CInt(Mid(cmbZoomMode.Text, 1, 1))

@@ -9,7 +9,7 @@ Module Main
     Public version = Application.ProductVersion
 
     Public mainScreen As Integer = 0 'Screen 0
-    Public playScrren As Integer = 1 'Screen 1
+    Public playScreen As Integer = 1 'Screen 1
     Public nowVolume As Integer = 100
     Public fixSingerMode As Boolean = False
     Public zoomModeStd As Integer = 3 'Fill Screen
@@ -183,7 +183,7 @@ Module Main
     Public Sub StartAPP()
         'Initial Value
         mainScreen = 0
-        playScrren = 0
+        playScreen = 0
         nowVolume = 100
         zoomModeStd = 3
         fixSingerMode = False
@@ -207,7 +207,7 @@ Module Main
         mainScreen = readIniValue("Settings", "mainScreen", 0)
         ' On first run playScreen was just written as 1, so the 0 default applies only to an
         ' existing file that lacks the key.
-        playScrren = readIniValue("Settings", "playScreen", 0)
+        playScreen = readIniValue("Settings", "playScreen", 0)
         nowVolume = readIniValue("Settings", "Volume", 100)
         topmostSetting = readIniString("Settings", "Topmost", "No")
         logoAtRight = If(readIniString("Settings", "logoAtRight", "Yes") = "Yes", True, False)

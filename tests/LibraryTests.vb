@@ -143,7 +143,7 @@ Public Class LibraryTests
         Dim file As String = Path.Combine(work.Folder, "a.mp4")
         IO.File.WriteAllText(file, "")
         Workspace.AnswerNextDialog(DialogResult.OK, file)
-        form.btnBrower.PerformClick()
+        form.btnBrowse.PerformClick()
         Assert.Equal(work.Folder, form.txtPath.Text)
         Assert.Equal("a.mp4", form.txtFilename.Text)
         Assert.Equal(Color.Green, form.labCheckFile.ForeColor)

@@ -22,7 +22,7 @@ Public Class SettingsTests
         form.txtZoomRatio.Text = "0.5"
         form.txtZoomAdjValue.Text = "-0.01"
         form.cmbSoundVolume.Text = "0.4"
-        form.cmbVideoRander.SelectedIndex = 2
+        form.cmbVideoRender.SelectedIndex = 2
         form.cmbDriveList.SelectedIndex = 1
         Dim drive As String = form.cmbDriveList.Text
         form.cmbLogo.SelectedIndex = 1
@@ -47,7 +47,7 @@ Public Class SettingsTests
             Assert.Equal("0.5", form.txtZoomRatio.Text)
             Assert.Equal("-0.01", form.txtZoomAdjValue.Text)
             Assert.Equal("0.4", form.cmbSoundVolume.Text)
-            Assert.Equal("opengl", form.cmbVideoRander.Text)
+            Assert.Equal("opengl", form.cmbVideoRender.Text)
             Assert.Equal(drive, form.cmbDriveList.Text)
             Assert.Equal(1, form.cmbLogo.SelectedIndex)
             Assert.True(form.chkDeInterlace.Checked)
@@ -110,19 +110,19 @@ Public Class SettingsTests
     Public Sub FieldOrderAndDefaultChannelAreKeptAfterARestart()
         Dim work As New Workspace()
         Dim form = Workspace.ShowConfig()
-        form.ChannelComboOne.Text = "歌手"
-        form.ChannelComboTwo.Text = "曲名"
-        form.ChannelComboThree.Text = "語系"
-        form.ChannelComboFour.Text = "(忽略)"
+        form.FieldComboOne.Text = "歌手"
+        form.FieldComboTwo.Text = "曲名"
+        form.FieldComboThree.Text = "語系"
+        form.FieldComboFour.Text = "(忽略)"
         form.cmbDefaultChannel.Text = "立體聲"
         form.Close()
         Assert.Contains("field_01=歌手", work.Ini())
 
         form = Workspace.ShowConfig()
-        Assert.Equal("歌手", form.ChannelComboOne.Text)
-        Assert.Equal("曲名", form.ChannelComboTwo.Text)
-        Assert.Equal("語系", form.ChannelComboThree.Text)
-        Assert.Equal("(忽略)", form.ChannelComboFour.Text)
+        Assert.Equal("歌手", form.FieldComboOne.Text)
+        Assert.Equal("曲名", form.FieldComboTwo.Text)
+        Assert.Equal("語系", form.FieldComboThree.Text)
+        Assert.Equal("(忽略)", form.FieldComboFour.Text)
         Assert.Equal("立體聲", form.cmbDefaultChannel.Text)
         form.Close()
     End Sub

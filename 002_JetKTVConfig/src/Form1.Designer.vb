@@ -25,7 +25,7 @@ Partial Class Form1
         cmbLogo = New ComboBox()
         cmbSoundVolume = New ComboBox()
         Label28 = New Label()
-        cmbVideoRander = New ComboBox()
+        cmbVideoRender = New ComboBox()
         txtZoomRatio = New TextBox()
         Label27 = New Label()
         GroupBox5 = New GroupBox()
@@ -70,10 +70,10 @@ Partial Class Form1
         Label38 = New Label()
         dragArea = New Label()
         cmbDefaultChannel = New ComboBox()
-        ChannelComboFour = New ComboBox()
-        ChannelComboThree = New ComboBox()
-        ChannelComboTwo = New ComboBox()
-        ChannelComboOne = New ComboBox()
+        FieldComboFour = New ComboBox()
+        FieldComboThree = New ComboBox()
+        FieldComboTwo = New ComboBox()
+        FieldComboOne = New ComboBox()
         Label41 = New Label()
         Label40 = New Label()
         btnAddtoDB = New Button()
@@ -83,7 +83,7 @@ Partial Class Form1
         grpEditor = New GroupBox()
         Label22 = New Label()
         btnURL = New Button()
-        btnBrower = New Button()
+        btnBrowse = New Button()
         labCheckFile = New Label()
         Label19 = New Label()
         cmbChannel = New ComboBox()
@@ -190,7 +190,7 @@ Partial Class Form1
         GroupBox6.Controls.Add(cmbLogo)
         GroupBox6.Controls.Add(cmbSoundVolume)
         GroupBox6.Controls.Add(Label28)
-        GroupBox6.Controls.Add(cmbVideoRander)
+        GroupBox6.Controls.Add(cmbVideoRender)
         GroupBox6.Controls.Add(txtZoomRatio)
         GroupBox6.Controls.Add(Label27)
         GroupBox6.ForeColor = Color.Red
@@ -342,14 +342,14 @@ Partial Class Form1
         Label28.Text = "智慧放大垂直位置微調"
         Label28.TextAlign = ContentAlignment.MiddleRight
         ' 
-        ' cmbVideoRander
+        ' cmbVideoRender
         ' 
-        cmbVideoRander.FormattingEnabled = True
-        cmbVideoRander.Items.AddRange(New Object() {"gpu", "direct3d", "opengl", "angle"})
-        cmbVideoRander.Location = New Point(194, 88)
-        cmbVideoRander.Name = "cmbVideoRander"
-        cmbVideoRander.Size = New Size(77, 27)
-        cmbVideoRander.TabIndex = 7
+        cmbVideoRender.FormattingEnabled = True
+        cmbVideoRender.Items.AddRange(New Object() {"gpu", "direct3d", "opengl", "angle"})
+        cmbVideoRender.Location = New Point(194, 88)
+        cmbVideoRender.Name = "cmbVideoRender"
+        cmbVideoRender.Size = New Size(77, 27)
+        cmbVideoRender.TabIndex = 7
         ' 
         ' txtZoomRatio
         ' 
@@ -769,10 +769,10 @@ Partial Class Form1
         groupSongAdd.Controls.Add(Label38)
         groupSongAdd.Controls.Add(dragArea)
         groupSongAdd.Controls.Add(cmbDefaultChannel)
-        groupSongAdd.Controls.Add(ChannelComboFour)
-        groupSongAdd.Controls.Add(ChannelComboThree)
-        groupSongAdd.Controls.Add(ChannelComboTwo)
-        groupSongAdd.Controls.Add(ChannelComboOne)
+        groupSongAdd.Controls.Add(FieldComboFour)
+        groupSongAdd.Controls.Add(FieldComboThree)
+        groupSongAdd.Controls.Add(FieldComboTwo)
+        groupSongAdd.Controls.Add(FieldComboOne)
         groupSongAdd.Controls.Add(Label41)
         groupSongAdd.Controls.Add(Label40)
         groupSongAdd.Controls.Add(btnAddtoDB)
@@ -830,45 +830,45 @@ Partial Class Form1
         cmbDefaultChannel.TabIndex = 10
         cmbDefaultChannel.Text = "左伴右唱"
         ' 
-        ' ChannelComboFour
+        ' FieldComboFour
         ' 
-        ChannelComboFour.FormattingEnabled = True
-        ChannelComboFour.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
-        ChannelComboFour.Location = New Point(437, 30)
-        ChannelComboFour.Name = "ChannelComboFour"
-        ChannelComboFour.Size = New Size(64, 27)
-        ChannelComboFour.TabIndex = 10
-        ChannelComboFour.Text = "曲名"
+        FieldComboFour.FormattingEnabled = True
+        FieldComboFour.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
+        FieldComboFour.Location = New Point(437, 30)
+        FieldComboFour.Name = "FieldComboFour"
+        FieldComboFour.Size = New Size(64, 27)
+        FieldComboFour.TabIndex = 10
+        FieldComboFour.Text = "曲名"
         ' 
-        ' ChannelComboThree
+        ' FieldComboThree
         ' 
-        ChannelComboThree.FormattingEnabled = True
-        ChannelComboThree.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
-        ChannelComboThree.Location = New Point(362, 30)
-        ChannelComboThree.Name = "ChannelComboThree"
-        ChannelComboThree.Size = New Size(64, 27)
-        ChannelComboThree.TabIndex = 10
-        ChannelComboThree.Text = "歌手"
+        FieldComboThree.FormattingEnabled = True
+        FieldComboThree.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
+        FieldComboThree.Location = New Point(362, 30)
+        FieldComboThree.Name = "FieldComboThree"
+        FieldComboThree.Size = New Size(64, 27)
+        FieldComboThree.TabIndex = 10
+        FieldComboThree.Text = "歌手"
         ' 
-        ' ChannelComboTwo
+        ' FieldComboTwo
         ' 
-        ChannelComboTwo.FormattingEnabled = True
-        ChannelComboTwo.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
-        ChannelComboTwo.Location = New Point(287, 30)
-        ChannelComboTwo.Name = "ChannelComboTwo"
-        ChannelComboTwo.Size = New Size(64, 27)
-        ChannelComboTwo.TabIndex = 10
-        ChannelComboTwo.Text = "性別"
+        FieldComboTwo.FormattingEnabled = True
+        FieldComboTwo.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
+        FieldComboTwo.Location = New Point(287, 30)
+        FieldComboTwo.Name = "FieldComboTwo"
+        FieldComboTwo.Size = New Size(64, 27)
+        FieldComboTwo.TabIndex = 10
+        FieldComboTwo.Text = "性別"
         ' 
-        ' ChannelComboOne
+        ' FieldComboOne
         ' 
-        ChannelComboOne.FormattingEnabled = True
-        ChannelComboOne.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
-        ChannelComboOne.Location = New Point(212, 30)
-        ChannelComboOne.Name = "ChannelComboOne"
-        ChannelComboOne.Size = New Size(64, 27)
-        ChannelComboOne.TabIndex = 10
-        ChannelComboOne.Text = "語系"
+        FieldComboOne.FormattingEnabled = True
+        FieldComboOne.Items.AddRange(New Object() {"語系", "歌手", "性別", "曲名", "(忽略)"})
+        FieldComboOne.Location = New Point(212, 30)
+        FieldComboOne.Name = "FieldComboOne"
+        FieldComboOne.Size = New Size(64, 27)
+        FieldComboOne.TabIndex = 10
+        FieldComboOne.Text = "語系"
         ' 
         ' Label41
         ' 
@@ -936,7 +936,7 @@ Partial Class Form1
         grpEditor.BackColor = Color.FromArgb(CByte(255), CByte(224), CByte(192))
         grpEditor.Controls.Add(Label22)
         grpEditor.Controls.Add(btnURL)
-        grpEditor.Controls.Add(btnBrower)
+        grpEditor.Controls.Add(btnBrowse)
         grpEditor.Controls.Add(labCheckFile)
         grpEditor.Controls.Add(Label19)
         grpEditor.Controls.Add(cmbChannel)
@@ -990,14 +990,14 @@ Partial Class Form1
         btnURL.Text = "貼上連結"
         btnURL.UseVisualStyleBackColor = True
         ' 
-        ' btnBrower
+        ' btnBrowse
         ' 
-        btnBrower.Location = New Point(314, 323)
-        btnBrower.Name = "btnBrower"
-        btnBrower.Size = New Size(64, 27)
-        btnBrower.TabIndex = 29
-        btnBrower.Text = "瀏覽..."
-        btnBrower.UseVisualStyleBackColor = True
+        btnBrowse.Location = New Point(314, 323)
+        btnBrowse.Name = "btnBrowse"
+        btnBrowse.Size = New Size(64, 27)
+        btnBrowse.TabIndex = 29
+        btnBrowse.Text = "瀏覽..."
+        btnBrowse.UseVisualStyleBackColor = True
         ' 
         ' labCheckFile
         ' 
@@ -1414,7 +1414,7 @@ Partial Class Form1
     Friend WithEvents Label7 As Label
     Friend WithEvents labCheckFile As Label
     Friend WithEvents btnSave As Button
-    Friend WithEvents btnBrower As Button
+    Friend WithEvents btnBrowse As Button
     Friend WithEvents txtFilename As TextBox
     Friend WithEvents txtPath As TextBox
     Friend WithEvents Label21 As Label
@@ -1446,7 +1446,7 @@ Partial Class Form1
     Friend WithEvents Label32 As Label
     Friend WithEvents Label31 As Label
     Friend WithEvents cmbSoundVolume As ComboBox
-    Friend WithEvents cmbVideoRander As ComboBox
+    Friend WithEvents cmbVideoRender As ComboBox
     Friend WithEvents btnUpdate As Button
     Friend WithEvents Label33 As Label
     Friend WithEvents cmbLogo As ComboBox
@@ -1459,10 +1459,10 @@ Partial Class Form1
     Friend WithEvents Label37 As Label
     Friend WithEvents groupSongAdd As GroupBox
     Friend WithEvents dragArea As Label
-    Friend WithEvents ChannelComboOne As ComboBox
-    Friend WithEvents ChannelComboFour As ComboBox
-    Friend WithEvents ChannelComboThree As ComboBox
-    Friend WithEvents ChannelComboTwo As ComboBox
+    Friend WithEvents FieldComboOne As ComboBox
+    Friend WithEvents FieldComboFour As ComboBox
+    Friend WithEvents FieldComboThree As ComboBox
+    Friend WithEvents FieldComboTwo As ComboBox
     Friend WithEvents Label40 As Label
     Friend WithEvents Label38 As Label
     Friend WithEvents Label41 As Label

@@ -32,7 +32,7 @@ Partial Public Class Form1
         txtZoomRatio.Text = zoomRatio
         txtZoomAdjValue.Text = zoomAdjValue
         cmbSoundVolume.Text = soundVolume.ToString("0.0")
-        cmbVideoRander.Text = videoRender
+        cmbVideoRender.Text = videoRender
 
         cmbDriveList.Items.Clear()
         cmbDriveList.Items.Add("{appDrive}")
@@ -57,10 +57,10 @@ Partial Public Class Form1
         chkDeInterlace.Checked = deInterlace
         chkRemoter.Checked = remoter
 
-        ChannelComboOne.Text = LanguageColumn
-        ChannelComboTwo.Text = GenderColumn
-        ChannelComboThree.Text = SingerColumn
-        ChannelComboFour.Text = SongNameColumn
+        FieldComboOne.Text = LanguageColumn
+        FieldComboTwo.Text = GenderColumn
+        FieldComboThree.Text = SingerColumn
+        FieldComboFour.Text = SongNameColumn
         cmbDefaultChannel.Text = defaultChannel
 
 
@@ -165,7 +165,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnNewSong.Click
+    Private Sub btnNewSong_Click(sender As Object, e As EventArgs) Handles btnNewSong.Click
         Dim sexSQL As String = ""
         Dim langSQL As String = ""
         Dim wordSQL As String = ""
@@ -377,7 +377,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub btnBrower_Click(sender As Object, e As EventArgs) Handles btnBrower.Click
+    Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
         fileDialog.InitialDirectory = txtPath.Text.TrimEnd("\")
         fileDialog.Filter = "歌曲檔|*.mpg;*.mpeg;*.mp4;*.mkv;*.avi;*.mov"
         If fileDialog.ShowDialog() = DialogResult.OK Then
@@ -415,7 +415,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub INIEdit(sender As Object, e As EventArgs) Handles cmbRecordType.TextChanged, txtRecordPath.TextChanged, chkRecordRestart.CheckedChanged, cmbMainScreen.SelectedIndexChanged, cmbPlayScreen.SelectedIndexChanged, chkTopMost.CheckedChanged, cmbDriveList.SelectedIndexChanged, txtZoomRatio.TextChanged, txtZoomAdjValue.TextChanged, cmbSoundVolume.TextChanged, cmbVideoRander.SelectedIndexChanged, cmbMixRatio.TextChanged, cmbZoomMode.SelectedIndexChanged, chkMixMode.CheckedChanged, chkFixSinger.CheckedChanged, cmbLogo.SelectedIndexChanged, chkDeInterlace.CheckedChanged, chkRemoter.CheckedChanged, cmbLoadingLimit.TextChanged, txtSongDB.TextChanged
+    Private Sub INIEdit(sender As Object, e As EventArgs) Handles cmbRecordType.TextChanged, txtRecordPath.TextChanged, chkRecordRestart.CheckedChanged, cmbMainScreen.SelectedIndexChanged, cmbPlayScreen.SelectedIndexChanged, chkTopMost.CheckedChanged, cmbDriveList.SelectedIndexChanged, txtZoomRatio.TextChanged, txtZoomAdjValue.TextChanged, cmbSoundVolume.TextChanged, cmbVideoRender.SelectedIndexChanged, cmbMixRatio.TextChanged, cmbZoomMode.SelectedIndexChanged, chkMixMode.CheckedChanged, chkFixSinger.CheckedChanged, cmbLogo.SelectedIndexChanged, chkDeInterlace.CheckedChanged, chkRemoter.CheckedChanged, cmbLoadingLimit.TextChanged, txtSongDB.TextChanged
 
         If isINIFilling Then Exit Sub
         isINIEdit = True
@@ -514,7 +514,7 @@ Partial Public Class Form1
         soundVolume = CDec(cmbSoundVolume.Text)
         writeIni("Adjustment", "soundVolume", soundVolume.ToString("0.0"))
 
-        videoRender = cmbVideoRander.Text
+        videoRender = cmbVideoRender.Text
         writeIni("Adjustment", "videoRender", videoRender)
 
         labStatus.Text = "設定已儲存。"

@@ -7,7 +7,7 @@ Partial Public Class Form1
 #Disable Warning BC42105 ' 函式結尾並不會傳回值
     ''' <summary>
     ''' Collects video files from the dropped paths, searching folders recursively. Each file name
-    ''' is split into up to four fields by the ChannelCombo order, and the rows go into dbView and
+    ''' is split into up to four fields by the FieldCombo order, and the rows go into dbView and
     ''' addSong from index 1. Wrong extensions and names with fewer than two parts count as
     ''' failures.
     ''' </summary>
@@ -16,7 +16,7 @@ Partial Public Class Form1
 #Enable Warning BC42105 ' 函式結尾並不會傳回值
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
         Dim fileCount As Integer = 0
-        Dim faildCount As Integer = 0
+        Dim failedCount As Integer = 0
         ' fileList is 1-based: fileCount is raised before storing, so slot 0 stays unused. It
         ' grows when a drop holds more files.
         Dim fileList(2000) As String
@@ -36,19 +36,19 @@ Partial Public Class Form1
                             If fileCount > UBound(fileList) Then ReDim Preserve fileList(fileCount * 2)
                             fileList(fileCount) = singlefile
                         Else
-                            faildCount += 1
+                            failedCount += 1
                         End If
                     Else
-                        faildCount += 1
+                        failedCount += 1
                     End If
                 Next
             Else
                 Dim ext As String = System.IO.Path.GetExtension(path).ToLower()
                 If InStr("|.mp4|.mpg|.mpeg|.mkv|.avi|.mov|", "|" & ext & "|") = 0 Then
-                    faildCount += 1
+                    failedCount += 1
                 Else
                     If Not System.IO.File.Exists(path) Then
-                        faildCount += 1
+                        failedCount += 1
                     Else
                         fileCount += 1
                         If fileCount > UBound(fileList) Then ReDim Preserve fileList(fileCount * 2)
@@ -84,7 +84,7 @@ Partial Public Class Form1
                 Dim txtPart() As String = System.IO.Path.GetFileNameWithoutExtension(path).Split("_-.".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 ' Names with fewer than two parts are neither listed nor stored.
                 If txtPart.Length < 2 Then
-                    faildCount += 1
+                    failedCount += 1
                 Else
                     fileCount += 1
                     lang = ""
@@ -95,7 +95,7 @@ Partial Public Class Form1
                     ' Each combo names the field held by the part at that position. A field chosen
                     ' by no combo stays empty, or 0 for sex. If two combos pick the same field,
                     ' the later position wins.
-                    Select Case ChannelComboOne.Text
+                    Select Case FieldComboOne.Text
                         Case "語系" : lang = txtPart(0).Trim
                         Case "歌手" : singer = txtPart(0).Trim
                         ' The sex is matched by substring. When no marker is found, sex stays 0
@@ -110,7 +110,7 @@ Partial Public Class Form1
                             End If
                         Case "曲名" : title = txtPart(0).Trim
                     End Select
-                    Select Case ChannelComboTwo.Text
+                    Select Case FieldComboTwo.Text
                         Case "語系" : lang = txtPart(1).Trim
                         Case "歌手" : singer = txtPart(1).Trim
                         Case "性別"
@@ -126,7 +126,7 @@ Partial Public Class Form1
                     ' The third and fourth parts are read only if present. Parts beyond the fourth
                     ' are ignored.
                     If txtPart.Length > 2 Then
-                        Select Case ChannelComboThree.Text
+                        Select Case FieldComboThree.Text
                             Case "語系" : lang = txtPart(2).Trim
                             Case "歌手" : singer = txtPart(2).Trim
                             Case "性別"
@@ -141,7 +141,7 @@ Partial Public Class Form1
                         End Select
                     End If
                     If txtPart.Length > 3 Then
-                        Select Case ChannelComboFour.Text
+                        Select Case FieldComboFour.Text
                             Case "語系" : lang = txtPart(3).Trim
                             Case "歌手" : singer = txtPart(3).Trim
                             Case "性別"
@@ -195,7 +195,7 @@ Partial Public Class Form1
                 End If
             Next p
             newCount = fileCount
-            labStatus.Text = $"辨識結果：成功 {newCount} 首歌曲，失敗 {faildCount} 首歌曲。"
+            labStatus.Text = $"辨識結果：成功 {newCount} 首歌曲，失敗 {failedCount} 首歌曲。"
             labShow.Text = $"加歌區：{newCount} 首歌曲"
             nowInAddMode = True
             setBtnAddtoDB(True)
@@ -432,14 +432,14 @@ Partial Public Class Form1
     ''' Saves the field order and default channel to the ini on every change. formLoadOK is set only
     ''' in Shown, so changes made while the form loads are not written.
     ''' </summary>
-    Private Sub selectChange(sender As Object, e As EventArgs) Handles ChannelComboOne.SelectedIndexChanged, ChannelComboFour.SelectedIndexChanged, ChannelComboThree.SelectedIndexChanged, ChannelComboTwo.SelectedIndexChanged, cmbDefaultChannel.SelectedIndexChanged
+    Private Sub selectChange(sender As Object, e As EventArgs) Handles FieldComboOne.SelectedIndexChanged, FieldComboFour.SelectedIndexChanged, FieldComboThree.SelectedIndexChanged, FieldComboTwo.SelectedIndexChanged, cmbDefaultChannel.SelectedIndexChanged
         If formLoadOK Then
-            ' Keys follow combo position, not meaning. field_01 stores whatever ChannelComboOne
+            ' Keys follow combo position, not meaning. field_01 stores whatever FieldComboOne
             ' holds, even if that is not a language.
-            LanguageColumn = ChannelComboOne.Text
-            GenderColumn = ChannelComboTwo.Text
-            SingerColumn = ChannelComboThree.Text
-            SongNameColumn = ChannelComboFour.Text
+            LanguageColumn = FieldComboOne.Text
+            GenderColumn = FieldComboTwo.Text
+            SingerColumn = FieldComboThree.Text
+            SongNameColumn = FieldComboFour.Text
             defaultChannel = cmbDefaultChannel.Text
             WriteUtf8Ini(iniFileName, "addSong", "field_01", LanguageColumn)
             WriteUtf8Ini(iniFileName, "addSong", "field_02", GenderColumn)

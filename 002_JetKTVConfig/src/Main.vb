@@ -312,7 +312,7 @@ Module Main
     ''' </summary>
     Public Function CountTextWords(ByVal input As String) As Integer
         Dim latinWord = ""
-        Dim cntLimit = 0
+        Dim wordCount = 0
         ' The space is appended before "(MV)" is removed, so it survives and the last letter run
         ' is always flushed inside the loop.
         input = (input.TrimEnd(" ") & " ").Replace("(MV)", "")
@@ -328,20 +328,20 @@ Module Main
                     ' Spaces are not letters, so a run never holds a space and Split with limit 1
                     ' returns one element. Each ASCII letter run therefore counts as exactly one
                     ' word.
-                    cntLimit += Split(latinWord, " ", 1).Length
+                    wordCount += Split(latinWord, " ", 1).Length
                     latinWord = ""
                 End If
                 If ChCode >= &H4E00 AndAlso ChCode <= &H9FFF Then
                     'Is Chinese Word
-                    cntLimit += 1
+                    wordCount += 1
                 End If
             End If
         Next
         If latinWord.Length > 0 Then
-            cntLimit += Split(latinWord, " ", 1).Length
+            wordCount += Split(latinWord, " ", 1).Length
             latinWord = ""
         End If
-        CountTextWords = cntLimit
+        CountTextWords = wordCount
     End Function
 
 

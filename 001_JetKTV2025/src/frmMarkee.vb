@@ -73,8 +73,8 @@ End Class
 Public Class OutlineLabel
     Inherits Label
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-        Dim TextColor As Color = Color.Black
-        Dim OutLineColor As Color = Me.ForeColor
+        Dim OutlineColor As Color = Color.Black
+        Dim FillColor As Color = Me.ForeColor
         Dim gs As Graphics = e.Graphics
         Dim sf As StringFormat = New StringFormat()
         sf.Alignment = StringAlignment.Center
@@ -85,14 +85,14 @@ Public Class OutlineLabel
         For x As Integer = -2 To 2
             For y As Integer = -2 To 2
                 If x <> 0 Or y <> 0 Then
-                    Dim br2 As Brush
-                    br2 = New SolidBrush(TextColor)
-                    gs.DrawString(Me.Text, Me.Font, br2, New RectangleF(0 + x, 0 + y, Width, Height), sf)
-                    br2.Dispose()
+                    Dim outlineBrush As Brush
+                    outlineBrush = New SolidBrush(OutlineColor)
+                    gs.DrawString(Me.Text, Me.Font, outlineBrush, New RectangleF(x, y, Width, Height), sf)
+                    outlineBrush.Dispose()
                 End If
             Next
         Next
-        Using fill As New SolidBrush(OutLineColor)
+        Using fill As New SolidBrush(FillColor)
             gs.DrawString(Me.Text, Me.Font, fill, New RectangleF(0, 0, Width, Height), sf)
         End Using
         sf.Dispose()

@@ -71,17 +71,17 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Mode 0 edits a library song and mode 1 edits a staged song; the colours tell the two apart.
+    ''' EDIT edits a library song and NEWSONG edits a staged song; the colours tell the two apart.
     ''' Any other value leaves the editor unchanged.
     ''' </summary>
     Sub setEditMode(Mode As Integer)
-        If Mode = 0 Then
+        If Mode = EDIT Then
             grpEditor.Text = "歌曲資訊編輯"
             grpEditor.BackColor = Color.FromArgb(255, 234, 212)
             dbView.BackColor = Color.FromArgb(255, 234, 212)
             btnSave.Text = "更新歌庫資訊"
             btnDelete.Text = "刪除歌曲"
-        ElseIf Mode = 1 Then
+        ElseIf Mode = NEWSONG Then
             grpEditor.Text = "新增歌曲編輯"
             grpEditor.BackColor = Color.FromArgb(222, 255, 222)
             dbView.BackColor = Color.FromArgb(222, 255, 222)
@@ -94,7 +94,7 @@ Partial Public Class Form1
     ''' This clears the list and disables the action buttons. The six columns must match the subitem
     ''' order added when rows are built here and in storeBack.
     ''' </summary>
-    Sub initInterface(Optional Mode As Integer = 0)
+    Sub initInterface(Optional Mode As Integer = EDIT)
         setBtnAddtoDB(False)
 
         setBtnSave(False)
@@ -323,7 +323,7 @@ Partial Public Class Form1
         Dim row As SongData = addSong(id)
         Dim arrSex As String() = {"女性", "男性", "團體"}
 
-        setEditMode(1)
+        setEditMode(NEWSONG)
         labNewID.Text = id.ToString
         txtID.Text = "待編"
         txtTitle.Text = row.Title
@@ -538,7 +538,7 @@ Partial Public Class Form1
         cmd.Parameters.AddWithValue("?", id)
         Dim data As OleDbDataReader = cmd.ExecuteReader
 
-        setEditMode(0)
+        setEditMode(EDIT)
 
         If data.Read Then
             ' This suppresses DataChange while the fields are being set, so loading a song does

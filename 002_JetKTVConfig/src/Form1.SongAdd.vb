@@ -58,7 +58,7 @@ Partial Public Class Form1
             End If
         Next
         If fileCount > 0 Then
-            initInterface(1)
+            initInterface(NEWSONG)
 
             Dim strSQL As String = "SELECT TOP 1 ID FROM qty_SongNew ORDER BY ID DESC"
             Dim oleRead = New OleDb.OleDbCommand(strSQL, conn).ExecuteReader
@@ -200,7 +200,7 @@ Partial Public Class Form1
             nowInAddMode = True
             setBtnAddtoDB(True)
             clearEditArea()
-            setEditMode(1)
+            setEditMode(NEWSONG)
 
             Return
         End If

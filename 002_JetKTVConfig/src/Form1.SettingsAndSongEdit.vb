@@ -365,7 +365,7 @@ Partial Public Class Form1
             If nowInAddMode Then
                 ' In add mode, list position + 1 is the addSong key, so the staged list must keep
                 ' the same order as addSong. For example, the third row maps to addSong(3).
-                getNewData(CInt(dbView.SelectedIndices(0)) + 1)
+                getNewData(dbView.SelectedIndices(0) + 1)
                 Exit Sub
             End If
             Dim lvi As ListViewItem = dbView.SelectedItems(0)
@@ -632,7 +632,7 @@ Partial Public Class Form1
         newSingerID = getSingerID(singer, cmbSex.SelectedIndex)
 
         juyin = getJuyin(txtTitle.Text)
-        strokes = getStroke(txtTitle.Text())
+        strokes = getStroke(txtTitle.Text)
         Dim strSQL As String = "UPDATE Tbl_Song SET Song_Title=?, Song_Singer=?, Song_SingerList=?, Song_Word=?, Song_Type=?, Song_Channel=?, Song_Filename=?, Song_Path=?, Song_Juyin=?, Song_Stroke=? WHERE Song_ID=?"
 
         Dim cmd As OleDbCommand = New OleDbCommand(strSQL, conn)

@@ -3,8 +3,6 @@ Imports JetKTVConfig.Main
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Disable Warning BC42105 ' 函式結尾並不會傳回值
-#Disable Warning BC42105 ' 函式結尾並不會傳回值
     ''' <summary>
     ''' Collects video files from the dropped paths, searching folders recursively. Each file name
     ''' is split into up to four fields by the FieldCombo order, and the rows go into dbView and
@@ -12,8 +10,6 @@ Partial Public Class Form1
     ''' failures.
     ''' </summary>
     Private Sub dragArea_DragDrop(sender As Object, e As DragEventArgs) Handles dbView.DragDrop, dragArea.DragDrop
-#Enable Warning BC42105 ' 函式結尾並不會傳回值
-#Enable Warning BC42105 ' 函式結尾並不會傳回值
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
         Dim fileCount As Integer = 0
         Dim failedCount As Integer = 0
@@ -76,7 +72,7 @@ Partial Public Class Form1
                 Dim path As String = fileList(p)
                 Dim fname As String = System.IO.Path.GetFileName(path)
                 Dim dir As String = System.IO.Path.GetDirectoryName(path)
-                Dim lang, singer, singerlist As String
+                Dim lang, singer As String
                 Dim sex As Integer
                 Dim title As String
                 ' "_", "-" and "." all separate fields, and empty pieces are dropped.
@@ -167,8 +163,7 @@ Partial Public Class Form1
                     ' skipped.
                     addSong(fileCount).ID = (lastID + p).ToString
                     addSong(fileCount).Lang = lang
-                    singerlist = singer
-                    addSong(fileCount).SingerList = singerlist
+                    addSong(fileCount).SingerList = singer
                     addSong(fileCount).Sex = sex
                     ' Singer keeps only the name before the first "&", and SingerList keeps them
                     ' all. "A&B" gives Singer "A" and SingerList "A&B".
@@ -407,8 +402,7 @@ Partial Public Class Form1
             insertCmd.Parameters.AddWithValue("?", s.dir)
             insertCmd.Parameters.AddWithValue("?", juyin)
             insertCmd.Parameters.AddWithValue("?", stroke)
-            Dim afCount As Integer = insertCmd.ExecuteNonQuery
-            afRec += afCount
+            afRec += insertCmd.ExecuteNonQuery
         Next
         If afRec > 0 Then
             labStatus.Text = $"加入 {afRec} 首歌成功"

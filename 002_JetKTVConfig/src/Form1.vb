@@ -19,7 +19,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' VB declares the upper bound here, so this array holds 2001 entries, indices 0 through 2000.
-    ''' An index above 2000 throws IndexOutOfRangeException.
+    ''' A drop of more songs grows it.
     ''' </summary>
     Dim addSong(2000) As SongData
     Dim newCount As Integer = 0
